@@ -7,7 +7,6 @@ Public Class StartTests
     Public Sub Start_WindowComesUpAndStaysUp()
         Dim info As New ProcessStartInfo("mono", """" & IO.Path.Combine(Form1Tests.root, "src/bin/Debug/net48/PCNATOR.exe") & """") With {.UseShellExecute = False}
         info.EnvironmentVariables("PATH") = IO.Path.Combine(Form1Tests.root, "stubs") & ":" & info.EnvironmentVariables("PATH")
-        info.EnvironmentVariables("MONO_IOMAP") = "all"
         Using program As Process = Process.Start(info)
             Try
                 Dim windows As String = ""
