@@ -55,10 +55,10 @@ Public Class Form1Tests
     <Fact>
     Public Sub SponsorBanner_ShowsItsFiveTextsInTurnEvery3Seconds()
         Dim banner As Label = Find(Of Label)("lbl_sponsor")
-        Dim seen As New List(Of String)
+        Dim seen As New List(Of String) From {banner.Text}
         Dim started As Date = Date.Now
         Pump(Function()
-                 If seen.Count = 0 OrElse seen.Last() <> banner.Text Then seen.Add(banner.Text)
+                 If seen.Last() <> banner.Text Then seen.Add(banner.Text)
                  Return seen.Count = 6
              End Function, 17)
         Assert.Equal({"由 NORTHSHOP 赞助", "-> 星河工作室 <-", "-> By Wanderer <-", "-> 在线购买使用PayPal <-", "Click Here...", "由 NORTHSHOP 赞助"}, seen)
