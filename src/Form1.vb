@@ -132,7 +132,7 @@ Public Class Form1
         If timer <= 0 Then
             Try
                 Shell(cline, AppWinStyle.MinimizedFocus)
-                If Not statustext.Contains("休眠状态") Or Not statustext.Contains("注销") Or Not statustext.Contains("应用程序") Then Me.Close()
+                If Not txt_action.Text.Contains("休眠状态") And Not txt_action.Text.Contains("注销") And Not txt_action.Text.Contains("应用程序") Then Me.Close()
             Catch ex As Exception
                 MsgBox("执行操作时出错!", MsgBoxStyle.Critical)
             End Try

@@ -72,12 +72,15 @@ Public Class Form1Tests
         Find(Of Button)("bt_accept").PerformClick()
     End Sub
 
+    ' Log off, hibernate and restart with apps leave the window open.
     <Theory>
-    <InlineData("重新启动", False, True, "", "计算机将重新启动1秒...", "/f /r")>
-    <InlineData("关闭", False, False, "", "计算机关闭中1秒...", "/s")>
-    <InlineData("关闭", True, False, "", "计算机关闭中1秒...", "/p")>
-    <InlineData("注销", False, False, "bye"" /r ""now", "计算机注销中1秒...", "/l /c ""bye /r now""")>
-    Public Sub Countdown_SendsTheSwitchesAtZeroAndCloses(ByVal action As String, ByVal skipWarning As Boolean, ByVal force As Boolean, ByVal comment As String, ByVal firstTick As String, ByVal switches As String)
+    <InlineData("重新启动", False, True, "", "计算机将重新启动1秒...", "/f /r", True)>
+    <InlineData("关闭", False, False, "", "计算机关闭中1秒...", "/s", True)>
+    <InlineData("关闭", True, False, "", "计算机关闭中1秒...", "/p", True)>
+    <InlineData("注销", False, False, "bye"" /r ""now", "计算机注销中1秒...", "/l /c ""bye /r now""", False)>
+    <InlineData("休眠状态", False, False, "", "计算机休眠中1秒...", "/h", False)>
+    <InlineData("重新启动 （还原应用程序）", False, False, "", "计算机将重新启动1秒...", "/g", False)>
+    Public Sub Countdown_SendsTheSwitchesAtZero(ByVal action As String, ByVal skipWarning As Boolean, ByVal force As Boolean, ByVal comment As String, ByVal firstTick As String, ByVal switches As String, ByVal closes As Boolean)
         Find(Of CheckBox)("chk_ignore").Checked = skipWarning
         Find(Of CheckBox)("chk_force").Checked = force
         Find(Of CheckBox)("chk_comment").Checked = comment <> ""
@@ -85,8 +88,9 @@ Public Class Form1Tests
         Schedule(action, 2)
         Assert.True(Pump(Function() Status() = firstTick, 1.5))
         Assert.Empty(Sent())
-        Assert.True(Pump(Function() form.IsDisposed, 2))
+        Assert.True(Pump(Function() Sent().Length > 0, 2))
         Assert.Equal({switches}, Sent())
+        Assert.Equal(closes, form.IsDisposed)
     End Sub
 
     <Theory>
