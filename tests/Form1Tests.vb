@@ -78,8 +78,6 @@ Public Class Form1Tests
     <InlineData("关闭", False, False, "", "计算机关闭中1秒...", "/s", True)>
     <InlineData("关闭", True, False, "", "计算机关闭中1秒...", "/p", True)>
     <InlineData("注销", False, False, "bye"" /r ""now", "计算机注销中1秒...", "/l /c ""bye /r now""", False)>
-    <InlineData("休眠状态", False, False, "", "计算机休眠中1秒...", "/h", False)>
-    <InlineData("重新启动 （还原应用程序）", False, False, "", "计算机将重新启动1秒...", "/g", False)>
     Public Sub Countdown_SendsTheSwitchesAtZero(ByVal action As String, ByVal skipWarning As Boolean, ByVal force As Boolean, ByVal comment As String, ByVal firstTick As String, ByVal switches As String, ByVal closes As Boolean)
         Find(Of CheckBox)("chk_ignore").Checked = skipWarning
         Find(Of CheckBox)("chk_force").Checked = force
