@@ -111,9 +111,10 @@ Public Class Form1Tests
         Assert.True(Pump(Function() Status().StartsWith("执行"), 1.5))
         Assert.Equal("执行" & target.ToString("d") & " " & target.ToLongTimeString(), Status())
         Assert.Empty(Sent())
-        Assert.True(Pump(Function() form.IsDisposed, 4))
+        Assert.True(Pump(Function() Sent().Length > 0, 4))
         Assert.True(Date.Now > target)
         Assert.Equal({"/s"}, Sent())
+        Assert.True(form.IsDisposed)
     End Sub
 
     <Theory>
