@@ -27,7 +27,6 @@ Public Class Form1
 
     Private Sub bt_accept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_accept.Click
         Dim action As String
-        Dim force As Boolean = False
         ' Reset so an earlier exact-time run cannot put this run into exact mode when another unit
         ' is chosen.
         exactend = 0
@@ -106,7 +105,7 @@ Public Class Form1
     End Sub
 
     Private Sub lbl_sponsor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_sponsor.Click
-        Dim link1 As Process = Process.Start("http://shop.sample-store.example")
+        Process.Start("http://shop.sample-store.example")
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -116,8 +115,7 @@ Public Class Form1
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
 
         If exactend <> 0 Then
-            Dim dtnowint As Long = Date.Now.ToFileTime
-            If dtnowint > exactend Then
+            If Date.Now.ToFileTime > exactend Then
                 timer = 0
             Else
                 timer = 22
