@@ -54,7 +54,7 @@ Public Class Form1
             modifier = 60 * 60 * 24
         ElseIf rb_exact.Checked Then
             Dim strdate As String = String.Format("{0:d}", dt_date.Value)
-            Dim strtime As String = String.Format("{0:T}", dt_time.Value.ToLongTimeString)
+            Dim strtime As String = dt_time.Value.ToLongTimeString
 
             ' The string is parsed back to a Date with the current culture, so its pieces must
             ' follow that culture's formats.
@@ -64,7 +64,7 @@ Public Class Form1
             exactend = exactdate.ToFileTime
         End If
 
-        time = Convert.ToDouble(nm_time.Value)
+        time = nm_time.Value
 
         ' modifier stays 0 in exact mode. Example: 5 with minutes gives 300 one-second ticks; 6000
         ' days gives 518,400,000.
