@@ -8,8 +8,8 @@ Public Class Form1
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Static keeps the index across ticks; each 3000 ms tick cycles it 1 to 5.
-        Static a As Double = 1
-        Select Case a
+        Static index As Integer = 1
+        Select Case index
             Case 1
                 lbl_sponsor.Text = "-> 星河工作室 <-"
             Case 2
@@ -21,8 +21,8 @@ Public Class Form1
             Case 5
                 lbl_sponsor.Text = "由 NORTHSHOP 赞助"
         End Select
-        a += 1
-        If (a > 5) Then a = 1
+        index += 1
+        If (index > 5) Then index = 1
     End Sub
 
     Private Sub bt_accept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_accept.Click
